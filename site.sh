@@ -8,7 +8,7 @@ ROOT=$PWD
 PORT=${PORT:-8080}
 FCGI_PORT=${FCGI_PORT:-9080}
 export SITE_URL="http://127.0.0.1:$PORT" SITE_ROOT="$ROOT/src"
-export PGPASSWORD=iphome
+export PGPASSWORD=iphome PGOPTIONS=--client-min-messages=warning
 RUN=$(mktemp -d)
 trap 'kill $(jobs -p) 2>/dev/null; wait 2>/dev/null; rm -rf "$RUN"' EXIT
 

@@ -55,7 +55,7 @@ Public Class FrameTests
     <Fact>
     Public Sub AlertsPingAtTheHospitalsInterval()
         Dim browser As Site = Site.SignIn("U1", "1")
-        Assert.Contains("setInterval(function () { $.get('/IP/Counter.ashx', { Module: 'IP' }); }, 1200000);", browser.GetPage())
+        Assert.Contains("setInterval(function () { $.get('/IP/Counter.ashx', { Module: 'IP' }); }, 600000);", browser.GetPage())
         Assert.Equal(HttpStatusCode.OK, browser.Client.GetAsync("/IP/Counter.ashx?Module=IP").Result.StatusCode)
     End Sub
 

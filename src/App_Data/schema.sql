@@ -6,7 +6,7 @@ CREATE TABLE IF NOT EXISTS hospital_settings (
     address3 varchar(100),
     address4 varchar(100),
     central_hospital boolean NOT NULL DEFAULT false,
-    user_login_validity_interval integer NOT NULL DEFAULT 20
+    user_login_validity_interval integer NOT NULL DEFAULT 10
 );
 
 CREATE TABLE IF NOT EXISTS multi_hospital (
@@ -60,7 +60,7 @@ CREATE TABLE IF NOT EXISTS counter (
 );
 
 INSERT INTO hospital_settings (hospital_name, address1, address2, address3, address4, central_hospital, user_login_validity_interval)
-SELECT 'General Hospital', 'Main Road', '', 'City', '', false, 20
+SELECT 'General Hospital', 'Main Road', '', 'City', '', false, 10
 WHERE NOT EXISTS (SELECT 1 FROM hospital_settings);
 
 INSERT INTO modules (modl_code, modl_name) VALUES ('IP', 'In patient'), ('OP', 'Out patient')

@@ -1,4 +1,3 @@
-
 Public Class AssemblyInfo
 
     Public Shared Function GetProductLogo() As String

@@ -1,4 +1,3 @@
-
 Public Class GenFunction
 
     'Sends a request without a signed-in user to the sign-in page, with the page asked for as the return address
