@@ -131,12 +131,13 @@ Public Class IP_IPHome
             Next
             If OldGroupId > 0 Then
                 sb.AppendLine("</article>")
+                sb.AppendLine("</div>")
             End If
 
             If dt.Rows.Count > 0 Then
                 menuContainer.InnerHtml = sb.ToString
             Else
-                menuContainer.InnerHtml = "<div style='margin-top:10px;padding-left:10px;font-size:12px;'>There is no menu available for you. You have no rights !<div>"
+                menuContainer.InnerHtml = "<div style='margin-top:10px;padding-left:10px;font-size:12px;'>There is no menu available for you. You have no rights !</div>"
             End If
 
             DirectCast(ToolBar1, UIComponents_ToolBar).ToolButtonList = Tbl
@@ -239,8 +240,8 @@ Public Class IP_IPHome
         End If
 
         Dim MenuBllModuleName = New Cylaza.Mediware.CAS.Domain.MenuBLL
-        dt = MenuBllModuleName.GetModuleName("OP")
-        If dt.Rows.Count > 1 Then
+        dt = MenuBllModuleName.GetModuleName("IP")
+        If dt.Rows.Count > 0 Then
             If Not IsDBNull(dt.Rows(0)("MODL_NAME")) Then
                 lblModuleTitle.InnerText = (dt.Rows(0)("MODL_NAME"))
             End If
@@ -349,6 +350,7 @@ Public Class IP_IPHome
                     sb.AppendLine("<li><a href='" & url & "'  id='" & r("MenuId") & "' data-index='" & idx & "'>" & Mid(r("MenuName").ToString, 1, 38) & "</a></li>")
                     idx += 1
                 Next
+                sb.AppendLine("</ul>")
 
                 DivTopMenu.InnerHtml = sb.ToString
 

@@ -6,6 +6,7 @@ Public Class FrameTests
         Dim html As String = Site.SignIn("U1", "2").GetPage()
         Assert.Contains(">General Hospital</h1>", Site.Element(html, "lblHospital", "</h1>") & "</h1>")
         Assert.EndsWith(">Main Road, City", Site.Element(html, "lblHospitalAddress", "</h2>"))
+        Assert.EndsWith(">In-patient care", Site.Element(html, "lblModuleTitle", "</h1>"))
     End Sub
 
     <Fact>
@@ -24,7 +25,7 @@ Public Class FrameTests
     Public Sub TopMenuLinksCarryTheModuleAndCutLongNames()
         Dim topMenu As String = Site.Element(Site.SignIn("U1", "1").GetPage(), "DivTopMenu", "</div>")
         Assert.Contains("<li><a href='../IP/Census.aspx?Module=IP'  id='60' data-index='0'>Nursing Station Patient List And Bed C</a></li>", topMenu)
-        Assert.Contains("<li><a href='../IP/Discharge.aspx?Type=D&Module=IP'  id='61' data-index='1'>Discharge Summary</a></li>", topMenu)
+        Assert.Contains("<li><a href='../IP/Discharge.aspx?Type=D&Module=IP'  id='61' data-index='1'>Discharge Summary</a></li>" & vbLf & "</ul>", topMenu)
         Assert.DoesNotContain("Admit Patient", topMenu)
     End Sub
 

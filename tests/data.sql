@@ -6,6 +6,7 @@ DELETE FROM nurse_station;
 DELETE FROM counter;
 DELETE FROM multi_hospital;
 UPDATE hospital_settings SET central_hospital = false, user_login_validity_interval = 10;
+UPDATE modules SET modl_name = 'In-patient care' WHERE modl_code = 'IP';
 
 INSERT INTO multi_hospital (mh_code, mhc_desc, address1, address2, address3, address4) VALUES
     ('1', 'General Hospital', '12 Park Street', '', 'Chennai', NULL),
