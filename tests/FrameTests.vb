@@ -1,4 +1,4 @@
-'Jobs 2, 5, 8 and 9: the hospital header, top menu, user panel, page frame and alerts
+'The hospital header, top menu, user panel, page frame and alerts
 Public Class FrameTests
 
     <Fact>

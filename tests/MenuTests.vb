@@ -1,4 +1,4 @@
-'Jobs 3 and 4: the side menu and the toolbar
+'The side menu and the toolbar
 Public Class MenuTests
 
     <Fact>

@@ -1,4 +1,4 @@
-'Job 1, session check and sign-in; job 10, the error log
+'The session check and sign-in, and the error log
 Public Class SessionTests
 
     <Fact>

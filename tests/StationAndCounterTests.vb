@@ -1,4 +1,4 @@
-'Jobs 6 and 7: the nursing stations and the counter
+'The nursing stations and the counter
 Public Class StationAndCounterTests
 
     <Fact>
