@@ -140,7 +140,7 @@ Public Class IP_IPHome
                 menuContainer.InnerHtml = "<div style='margin-top:10px;padding-left:10px;font-size:12px;'>There is no menu available for you. You have no rights !</div>"
             End If
 
-            DirectCast(ToolBar1, UIComponents_ToolBar).ToolButtonList = Tbl
+            ToolBar1.ToolButtonList = Tbl
             _ReturnValue = True
 
         Catch ex As Exception
